@@ -38,6 +38,32 @@ namespace jalroVik.Utility
 			ref string lpFileName
         );
 
+		// Mono throws after the call when a VBByRefStr argument is null, so the calls that pass
+		// null on purpose use these overloads, whose plain by-value strings pass null as NULL.
+		[DllImport("kernel32.dll", CharSet=CharSet.Auto, SetLastError=true)]
+		private static extern int GetPrivateProfileString(
+            [MarshalAs(UnmanagedType.VBByRefStr)]
+			ref string lpApplicationName,
+			string lpKeyName,
+            [MarshalAs(UnmanagedType.VBByRefStr)]
+			ref string lpDefault,
+            [MarshalAs(UnmanagedType.VBByRefStr)]
+			ref string lpReturnedString,
+            int nSize,
+            [MarshalAs(UnmanagedType.VBByRefStr)]
+			ref string lpFileName
+        );
+
+		[DllImport("kernel32.dll", CharSet=CharSet.Auto, SetLastError=true)]
+		private static extern int WritePrivateProfileString(
+            [MarshalAs(UnmanagedType.VBByRefStr)]
+			ref string lpApplicationName,
+			string lpKeyName,
+			string lpString,
+            [MarshalAs(UnmanagedType.VBByRefStr)]
+			ref string lpFileName
+        );
+
 		private string smFileName;
 		/// <summary>
 		/// The lock is static but replaced by every constructor, so instances created at different
@@ -62,7 +88,7 @@ namespace jalroVik.Utility
 				{
 					string sValue = null;
 					// A null value makes WritePrivateProfileString delete the key.
-					nRet = WritePrivateProfileString(ref Application, ref Key, ref sValue, ref smFileName);
+					nRet = WritePrivateProfileString(ref Application, Key, sValue, ref smFileName);
                 }
 			}
 		}
@@ -161,7 +187,7 @@ namespace jalroVik.Utility
                 string sKey = null;
                 string sDefault = "";
                 {
-                    nRet = GetPrivateProfileString(ref Application, ref sKey, ref sDefault, ref mBuffer, Strings.Len(mBuffer), ref smFileName);
+                    nRet = GetPrivateProfileString(ref Application, sKey, ref sDefault, ref mBuffer, Strings.Len(mBuffer), ref smFileName);
                 }
             }
 
@@ -192,7 +218,7 @@ namespace jalroVik.Utility
                 {
                     // A null key deletes the whole section with all its keys.
                     WritePrivateProfileString(
-                        ref Application, ref sKey, ref sValue, ref smFileName);
+                        ref Application, sKey, sValue, ref smFileName);
                 }
             }
         }
