@@ -106,14 +106,10 @@ namespace jalroVik.Utility
 		}
 
 
-		/// <summary>
-		/// If the key is missing, TryGetValue overwrites defaultValue with default(TValue), so the
-		/// supplied default is never returned.
-		/// </summary>
 		public static TValue GetDictionaryValue<TKey, TValue>(Dictionary<TKey, TValue> dict, TKey key, TValue defaultValue)
 		{
-			dict.TryGetValue(key, out defaultValue);
-			return defaultValue;
+			TValue value;
+			return dict.TryGetValue(key, out value) ? value : defaultValue;
 		}
 
 		/// <summary>
