@@ -83,8 +83,8 @@ Public Class frmMain
         ' Sito web prisania
         If lstPrograms.SelectedItems.Count > 0 Then
             Dim webLink As String = "http://www.prisania.example/main/search.php?q={0}&r=0&s=Cerca&in=&ex=&ep=&be=&t=downloads&adv=0"
-            ' The program's display name fills the q= search parameter.
-            Process.Start(String.Format(webLink, lstPrograms.SelectedItems(0).Text))
+            ' The program's display name, escaped, fills the q= search parameter.
+            Process.Start(String.Format(webLink, Uri.EscapeDataString(lstPrograms.SelectedItems(0).Text)))
         End If
     End Sub
 
