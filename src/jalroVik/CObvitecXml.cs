@@ -14,7 +14,7 @@ namespace jalroVik
 
 		public virtual void Read(string sFileName)
 		{
-			var oReader = new XmlTextReader(sFileName);
+			using var oReader = new XmlTextReader(sFileName);
 			// No resolver, so external entities and DTD references are not fetched while reading.
 			oReader.XmlResolver = null;
 			string sExePath = "";
