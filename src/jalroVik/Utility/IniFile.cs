@@ -189,11 +189,11 @@ namespace jalroVik.Utility
                 {
                     nRet = GetPrivateProfileString(ref Application, sKey, ref sDefault, ref mBuffer, Strings.Len(mBuffer), ref smFileName);
                 }
-            }
 
-            // Only the first nRet characters are valid; splitting on "\0" leaves empty trailing
-            // parts, which are dropped below.
-            vals = Strings.Split(Strings.Mid(mBuffer, 1, nRet), "\0");
+                // Only the first nRet characters are valid; splitting on "\0" leaves empty trailing
+                // parts, which are dropped below.
+                vals = Strings.Split(Strings.Mid(mBuffer, 1, nRet), "\0");
+            }
 
             for (nCount = Information.LBound(vals, 1); (nCount <= Information.UBound(vals, 1)); nCount++)
 					{
