@@ -80,16 +80,9 @@ namespace jalroVik.Utility
 
 		public void RemoveKey(string Application, string Key)
 		{
-			long nRet;
-
-            object temp_LockVar0 = oLockObject;
-			ObjectFlowControl.CheckForSyncLockOnValueType(temp_LockVar0);
-			lock(temp_LockVar0) {
-				{
-					string sValue = null;
-					// A null value makes WritePrivateProfileString delete the key.
-					nRet = WritePrivateProfileString(ref Application, Key, sValue, ref smFileName);
-                }
+			lock (oLockObject) {
+				// A null value makes WritePrivateProfileString delete the key.
+				WritePrivateProfileString(ref Application, Key, null, ref smFileName);
 			}
 		}
 
@@ -136,7 +129,7 @@ namespace jalroVik.Utility
 				var sTemp = GetKey(sApplication, sKey);
 				vals = Strings.Split(sTemp, ",");
 				return new DateTime(Conversions.ToInteger(vals[0]), Conversions.ToInteger(vals[1]), Conversions.ToInteger(vals[2]), Conversions.ToInteger(vals[3]), Conversions.ToInteger(vals[4]), Conversions.ToInteger(vals[5]));
-			} catch (Exception exc) {
+			} catch (Exception) {
 				return default(DateTime);
 			}
 		}
@@ -155,7 +148,7 @@ namespace jalroVik.Utility
                 vals = Strings.Split(sTemp, ",");
                 return new DateTime(Conversions.ToInteger(vals[0]), Conversions.ToInteger(vals[1]), Conversions.ToInteger(vals[2]), Conversions.ToInteger(vals[3]), Conversions.ToInteger(vals[4]), Conversions.ToInteger(vals[5]));
             }
-            catch (Exception exc)
+            catch (Exception)
             {
                 return default(DateTime);
             }
@@ -167,7 +160,6 @@ namespace jalroVik.Utility
         public Collection GetKeys(string Application)
         {
             string[] vals;
-            Collection oReturn;
             int nRet;
             int nCount;
             var oKeys = new Collection();
@@ -179,16 +171,10 @@ namespace jalroVik.Utility
                 mBuffer = Strings.Space(20000);
             }
 
-            object temp_LockVar1 = oLockObject;
-
-            ObjectFlowControl.CheckForSyncLockOnValueType(temp_LockVar1);
-
-            lock(temp_LockVar1) {
-                string sKey = null;
+            lock (oLockObject) {
                 string sDefault = "";
-                {
-                    nRet = GetPrivateProfileString(ref Application, sKey, ref sDefault, ref mBuffer, Strings.Len(mBuffer), ref smFileName);
-                }
+                // A null key makes the API return every key name of the section.
+                nRet = GetPrivateProfileString(ref Application, null, ref sDefault, ref mBuffer, Strings.Len(mBuffer), ref smFileName);
 
                 // Only the first nRet characters are valid; splitting on "\0" leaves empty trailing
                 // parts, which are dropped below.
@@ -202,24 +188,15 @@ namespace jalroVik.Utility
                     oKeys.Add(vals[nCount]);
                 }
 					}
-            oReturn = oKeys;
-
-            return oReturn;
+            return oKeys;
         }
 		public void RemoveApplication(string Application)
         {
-            object temp_LockVar2 = oLockObject;
-            ObjectFlowControl.CheckForSyncLockOnValueType(temp_LockVar2);
-
-            lock (temp_LockVar2)
+            lock (oLockObject)
             {
-                string sKey = null;
-                string sValue = null;
-                {
-                    // A null key deletes the whole section with all its keys.
-                    WritePrivateProfileString(
-                        ref Application, sKey, sValue, ref smFileName);
-                }
+                // A null key deletes the whole section with all its keys.
+                WritePrivateProfileString(
+                    ref Application, null, null, ref smFileName);
             }
         }
         public string FileName
@@ -234,40 +211,27 @@ namespace jalroVik.Utility
         /// </summary>
         private string GetKey(string Application, string Key, string sDefault = "")
         {
-            string result;
-
-            long nRet;
+            int nRet;
             string sValue;
 
-            object temp_LockVar3 = oLockObject;
-            ObjectFlowControl.CheckForSyncLockOnValueType(temp_LockVar3);
-
-            lock (temp_LockVar3)
+            lock (oLockObject)
             {
                 sValue = new string('\0', 255);
                 nRet = GetPrivateProfileString(
                     ref Application, ref Key, ref sDefault, ref sValue, Strings.Len(sValue), ref smFileName);
                 // nRet is the number of characters copied, excluding the terminating null.
-                sValue = Strings.Left(sValue, (int)nRet);
-                result = sValue;
+                sValue = Strings.Left(sValue, nRet);
             }
 
-            return result;
+            return sValue;
         }
 
 
         private void SetKey(string Application, string Key, string Value)
         {
-            long nRet;
-
-            object temp_LockVar4 = oLockObject;
-            ObjectFlowControl.CheckForSyncLockOnValueType(temp_LockVar4);
-
-            lock (temp_LockVar4)
+            lock (oLockObject)
             {
-                {
-                    nRet = WritePrivateProfileString(ref Application, ref Key, ref Value, ref smFileName);
-                }
+                WritePrivateProfileString(ref Application, ref Key, ref Value, ref smFileName);
             }
         }
     }
