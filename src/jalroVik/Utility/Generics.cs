@@ -28,7 +28,7 @@ namespace jalroVik.Utility
 		/// </summary>
 		public static T IIf<T>(bool expression, T valueOnTrue, T valueOnFalse)
 		{
-			if (expression == true)
+			if (expression)
 				return valueOnTrue;
 			else
 				return valueOnFalse;
@@ -57,12 +57,10 @@ namespace jalroVik.Utility
 		/// </summary>
 		public static T Min<T>(T firstValue, params T[] values) where T : IComparable
 		{
-            T current;
             T min = firstValue;
 
-			foreach (T current_loopVariable in values)
+			foreach (T current in values)
 			{
-                current = current_loopVariable;
 				if (min.CompareTo(current) > 0)
 				{
 					min = current;
@@ -73,12 +71,10 @@ namespace jalroVik.Utility
 
 		public static T Max<T>(T firstValue, params T[] values) where T : IComparable
 		{
-			T current;
             T max = firstValue;
 
-			foreach (T current_loopVariable in values)
+			foreach (T current in values)
 			{
-                current = current_loopVariable;
 				if (max.CompareTo(current) < 0)
 				{
 					max = current;
@@ -117,34 +113,28 @@ namespace jalroVik.Utility
 		/// </summary>
 		public static string Nvl(string value, string oDefault)
 		{
-            string result;
-            if ((string.IsNullOrEmpty(value)))
-				result = oDefault;
+            if (string.IsNullOrEmpty(value))
+				return oDefault;
 			else
-				result = value;
-			return result;
+				return value;
 		}
 
 		public static object Nvl(object value, object oDefault)
 		{
-            object result;
             // The non-short-circuit "|" still evaluates the DBNull test when value is null, which
             // is harmless since "is" yields false.
-            if ((Information.IsNothing(value) | value is DBNull))
-				result = oDefault;
+            if (Information.IsNothing(value) | value is DBNull)
+				return oDefault;
 			else
-				result = value;
-			return result;
+				return value;
 		}
 
 		public static T Nvl<T>(object value, T oDefault)
 		{
-            T result;
-            if ((Information.IsNothing(value) | value is DBNull))
-				result = oDefault;
+            if (Information.IsNothing(value) | value is DBNull)
+				return oDefault;
 			else
-				result = Conversions.ToGenericParameter<T>(value);
-			return result;
+				return Conversions.ToGenericParameter<T>(value);
 		}
 
 		#endregion
