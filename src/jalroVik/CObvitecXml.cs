@@ -1,5 +1,4 @@
 using System.Xml;
-using Microsoft.VisualBasic;
 
 namespace jalroVik
 {
