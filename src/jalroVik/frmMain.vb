@@ -62,12 +62,12 @@ Public Class frmMain
 
     Private Sub lstPrograms_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles lstPrograms.DoubleClick, ExecuteToolStripMenuItem.Click
-        Dim NP As String
+        Dim exeName As String
         If lstPrograms.SelectedItems.Count > 0 Then
             Dim ini As IniFile = New IniFile(lstPrograms.SelectedItems(0).Tag)
             ' Gives the same exe path checked in LoadTree, e.g. X-Foo.ini becomes X-Foo.exe.
-            NP = Path.ChangeExtension(ini.FileName, "exe")
-            Process.Start(NP)
+            exeName = Path.ChangeExtension(ini.FileName, "exe")
+            Process.Start(exeName)
         End If
     End Sub
 
@@ -92,16 +92,14 @@ Public Class frmMain
         ' Credits
         If lstPrograms.SelectedItems.Count > 0 Then
             Dim ini As IniFile = New IniFile(lstPrograms.SelectedItems(0).Tag)
-            With ini
-                frmAboutAuthor.doShow( _
-                lstPrograms.SelectedItems(0).Text, _
-                ini("Version", "Ini Author"), _
-                ini("Version", "Ini Revision"), _
-                ini("Version", "Ini Rev.Author"), _
-                ini("Version", "Ini Date"), _
-                ini("Version", "Launcher") _
-                )
-            End With
+            frmAboutAuthor.doShow( _
+            lstPrograms.SelectedItems(0).Text, _
+            ini("Version", "Ini Author"), _
+            ini("Version", "Ini Revision"), _
+            ini("Version", "Ini Rev.Author"), _
+            ini("Version", "Ini Date"), _
+            ini("Version", "Launcher") _
+            )
         End If
     End Sub
 
